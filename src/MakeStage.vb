@@ -30,7 +30,7 @@ Public Class MakeStage
 
             ' Label 45 is placed at (81, 181).
             X = Int(i / 20) * 30 + 21                                               '行
-            Y = i Mod 20 * 30 + 31                                                  '列
+            Y = (i Mod 20) * 30 + 31                                                '列
 
             BlockLabels(i) = New Label                                              'ラベルを追加
 
