@@ -10,7 +10,7 @@ Public Class MakeStageTests
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         Form = New MakeStage()
         Form.Show()
-        Cells = Form.Controls.OfType(Of Label)().Where(Function(l) l.Text = "").OrderBy(Function(l) l.TabIndex).ToArray()
+        Cells = GridOf(Form)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -57,13 +57,26 @@ Public Class MakeStageTests
         ClickCell(player)
     End Sub
 
+    ' The player at 45, a wall at 300 and a passable wall at 200, on floor.
+    Private Sub DrawPlayerWallAndPassableWall()
+        PlaceOnFloor(45)
+        Check("RadioButton2")
+        ClickCell(300)
+        Check("RadioButton3")
+        ClickCell(200)
+    End Sub
+
+    Private Shared Function GridOf(shown As Form) As Label()
+        Return shown.Controls.OfType(Of Label)().Where(Function(l) l.Text = "").OrderBy(Function(l) l.TabIndex).ToArray()
+    End Function
+
     <Fact>
     Public Sub StartOpensTheFormWithItsGrid()
         Dim application = Activator.CreateInstance(GetType(MakeStage).Assembly.GetType("WindowsApplication1.My.MyApplication"), True)
         application.GetType().GetMethod("OnCreateMainForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(application, Nothing)
         Dim main = CType(application.GetType().GetProperty("MainForm", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(application), Form)
         main.Show()
-        Dim grid = main.Controls.OfType(Of Label)().Where(Function(l) l.Text = "").OrderBy(Function(l) l.TabIndex).ToArray()
+        Dim grid = GridOf(main)
         Assert.IsType(Of MakeStage)(main)
         Assert.NotNull(main.BackgroundImage)
         Assert.Equal(400, grid.Length)
@@ -133,11 +146,7 @@ Public Class MakeStageTests
 
     <Fact>
     Public Sub SaveWritesTheStageWithBorderAndSpawnMarkers()
-        PlaceOnFloor(45)
-        Check("RadioButton2")
-        ClickCell(300)
-        Check("RadioButton3")
-        ClickCell(200)
+        DrawPlayerWallAndPassableWall()
         Check("RadioButton6")
         Assert.Equal("保存が完了しました", PressForMessage("Button5"))
         Dim expected = {"1111111111111111111111",
@@ -181,11 +190,7 @@ Public Class MakeStageTests
 
     <Fact>
     Public Sub LoadBringsTheSavedStageBack()
-        PlaceOnFloor(45)
-        Check("RadioButton2")
-        ClickCell(300)
-        Check("RadioButton3")
-        ClickCell(200)
+        DrawPlayerWallAndPassableWall()
         Check("RadioButton7")
         Assert.Equal("保存が完了しました", PressForMessage("Button5"))
         Dim saved = Colors()
