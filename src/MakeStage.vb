@@ -276,6 +276,11 @@ Public Class MakeStage
         Dim y As Byte
         Dim i As Integer
         Dim X As Byte
+        ' A slot that has never been saved has no file: tell the user and leave the grid as it is.
+        If Not File.Exists("./date/stage/stage" & StageSelect & ".dat") Then
+            MsgBox("保存されたステージがありません")
+            Exit Sub
+        End If
         Stage = New StreamReader("./date/stage/stage" & StageSelect & ".dat",
                                   Encoding.GetEncoding("Shift-JIS"))
         str = Stage.ReadLine()

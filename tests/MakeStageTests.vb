@@ -197,5 +197,8 @@ Public Class MakeStageTests
         Press("Button2")
         Press("Button4")
         Assert.Equal(saved, Colors())
+        File.Delete("date/stage/stage28.dat")
+        Assert.Equal("保存されたステージがありません", PressForMessage("Button4"))
+        Assert.Equal(saved, Colors())
     End Sub
 End Class
