@@ -130,7 +130,7 @@ Public Class MakeStage
         PlayerHozon = 400
     End Sub
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        Call StageLood()
+        Call StageLoad()
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
@@ -269,7 +269,7 @@ Public Class MakeStage
         HozonFile.Close()
     End Sub
     '***********************************************************************ここから保存データ読み込み
-    Private Sub StageLood()
+    Private Sub StageLoad()
         ' This local hides the Stage field, so the grid is reached through Me.Stage.
         Dim Stage As StreamReader
         Dim str As String
