@@ -270,8 +270,7 @@ Public Class MakeStage
     End Sub
     '***********************************************************************ここから保存データ読み込み
     Private Sub StageLoad()
-        ' This local hides the Stage field, so the grid is reached through Me.Stage.
-        Dim Stage As StreamReader
+        Dim StageFile As StreamReader
         Dim str As String
         Dim y As Byte
         Dim i As Integer
@@ -281,9 +280,9 @@ Public Class MakeStage
             MsgBox("保存されたステージがありません")
             Exit Sub
         End If
-        Stage = New StreamReader("./date/stage/stage" & StageSelect & ".dat",
+        StageFile = New StreamReader("./date/stage/stage" & StageSelect & ".dat",
                                   Encoding.GetEncoding("Shift-JIS"))
-        str = Stage.ReadLine()
+        str = StageFile.ReadLine()
         y = 0
         ' Each line fills one row of Me.Stage. A line with fewer than 22 values, or a file with
         ' more than 22 lines, throws IndexOutOfRangeException.
@@ -293,9 +292,9 @@ Public Class MakeStage
                 Me.Stage(y, X) = Val(data(X))
             Next
             y += 1
-            str = Stage.ReadLine()
+            str = StageFile.ReadLine()
         Loop
-        Stage.Close()
+        StageFile.Close()
 
         For y = 1 To 20
             For X = 1 To 20
