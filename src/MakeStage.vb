@@ -221,24 +221,24 @@ Public Class MakeStage
         X = Int(PlayerHozon / 20) - 5
         Y = PlayerHozon Mod 20 - 5
 
-        ' A negative start would overflow the Byte conversion in the loops below.
+        ' A negative start would overflow the Byte loop variables below.
         If X < 0 Then
             X = 0
         End If
         If Y < 0 Then
             Y = 0
         End If
-        YMax = X + 10
-        If YMax > 19 Then
-            YMax = 20
-        End If
-        XMax = Y + 10
+        XMax = X + 10
         If XMax > 19 Then
-            XMax = 19
+            XMax = 20
+        End If
+        YMax = Y + 10
+        If YMax > 19 Then
+            YMax = 19
         End If
 
-        For y2 = CType(Y, Byte) To CType(XMax, Byte)
-            For x2 = CType(X, Byte) To CType(YMax, Byte)
+        For y2 = Y To YMax
+            For x2 = X To XMax
                 ' Count drops once per removed marker, so afterwards it holds only the spawn spots
                 ' outside the player's area.
                 If Stage(y2, x2) = 3 Then
