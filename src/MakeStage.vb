@@ -44,7 +44,7 @@ Public Class MakeStage
             BlockLabels(i).Visible = True                                           '表示されている状態にする。
 
             ' blockLabels_Click reads TabIndex back as the index into BlockLabels.
-            BlockLabels(i).TabIndex = i                                             'ブロックを判別する為にTabIndexに番号を指定(Stage_Click参照)
+            BlockLabels(i).TabIndex = i                                             'ブロックを判別する為にTabIndexに番号を指定(blockLabels_Click参照)
             AddHandler BlockLabels(i).Click, AddressOf blockLabels_Click            'ブロックにクリックイベントハンドラを追加する。
         Next i
 
